@@ -1,0 +1,8 @@
+''' <summary>
+''' Help text on each field of the Advanced Settings window.
+''' </summary>
+Public Class AdvancedHelp
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Me.Close()
+    End Sub
+End Class
