@@ -343,14 +343,16 @@ Partial Public Class P805Main
         cmdSuccess = 0
     End Sub
 
-    Private Sub ccFrqSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ccFrqSet.Click
+    Private Sub ccFrqSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ccFrqSet.Click, mFrqSet.Click
+        ' mFrqSet sets mFrequency with the same snapping, trimming and dither handling.
+        Dim ccFrequency As NumericUpDown = If(sender Is mFrqSet, mFrequency, Me.ccFrequency)
         Dim s As String
         Dim disabledither As Boolean = False
-        ' Below 1000 Hz the dither settings group is disabled. If dither is on (ditherEn = -1),
+        ' Below 1000 Hz the dither settings group is disabled. If dither is on (ditherEn = 1),
         ' the device is told to turn it off with "KQS*" before the frequency is sent.
         If ccFrequency.Value < 1000 Then
             AdvancedSettings.GroupBox4.Enabled = False
-            If ditherEn = -1 Then
+            If ditherEn = 1 Then
                 ditherEn = 0
                 AdvancedSettings.DitherCmdSrc.SelectedIndex = ditherEn
                 RBytes = 1

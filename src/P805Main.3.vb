@@ -83,7 +83,7 @@ Partial Public Class P805Main
             AdvancedSettings.GroupBox4.Enabled = False
             ' Dither is switched off on the device ("KQS*") before the frequency is sent, and the
             ' dither source box is set to match.
-            If ditherEn = True Then    'disable first, must update readout
+            If ditherEn = 1 Then    'disable first, must update readout
                 ditherEn = 0
                 AdvancedSettings.DitherCmdSrc.SelectedIndex = ditherEn
 

@@ -129,11 +129,11 @@ Partial Public Class P805Main
             readResponse = readResponse + s
             ' Each five-character field is clamped to its limit and flagged. rampi and dcmin have
             ' only an upper limit.
-            If Val(Mid$(s, 7, 5)) < 0.2 Then
-                rmpdc = 0.2
-                OutOfRange = True
-            ElseIf Val(Mid$(s, 7, 5)) > 10 Then
+            If Val(Mid$(s, 7, 5)) < 10 Then
                 rmpdc = 10
+                OutOfRange = True
+            ElseIf Val(Mid$(s, 7, 5)) > 500 Then
+                rmpdc = 500
                 OutOfRange = True
             Else
                 rmpdc = Val(Mid$(s, 7, 5))
@@ -146,25 +146,25 @@ Partial Public Class P805Main
             End If
 
             If Val(Mid$(s, 29, 5)) < 2500 Then
-                dcmax = 50
+                dcmax = 2500
                 OutOfRange = True
             ElseIf Val(Mid$(s, 29, 5)) > 5000 Then
-                dcmax = 100
+                dcmax = 5000
                 OutOfRange = True
             Else
                 dcmax = Val(Mid$(s, 29, 5))
             End If
             If Val(Mid$(s, 40, 5)) > 2500 Then
-                dcmin = 50
+                dcmin = 2500
                 OutOfRange = True
             Else
                 dcmin = Val(Mid$(s, 40, 5))
             End If
             If Val(Mid$(s, 51, 5)) < 50 Then
-                dcxch = 1
+                dcxch = 50
                 OutOfRange = True
             ElseIf Val(Mid$(s, 51, 5)) > 5000 Then
-                dcxch = 100
+                dcxch = 5000
                 OutOfRange = True
             Else
                 dcxch = Val(Mid$(s, 51, 5))
