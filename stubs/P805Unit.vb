@@ -9,27 +9,31 @@ Public Module P805Unit
 
     ' Commands without digits: the setting each one sets and the value it sets it to.
     Private ReadOnly Fixed As New Dictionary(Of String, KeyValuePair(Of String, Integer)) From {
-        {"KUS", New KeyValuePair(Of String, Integer)("trigger", 0)}, {"KUN", New KeyValuePair(Of String, Integer)("trigger", 1)},
-        {"KQS", New KeyValuePair(Of String, Integer)("dither", 0)}, {"KQN", New KeyValuePair(Of String, Integer)("dither", 1)},
-        {"S0", New KeyValuePair(Of String, Integer)("source", 0)}, {"S1", New KeyValuePair(Of String, Integer)("source", 1)},
-        {"A0", New KeyValuePair(Of String, Integer)("action", 0)}, {"A1", New KeyValuePair(Of String, Integer)("action", 1)},
-        {"R1", New KeyValuePair(Of String, Integer)("resolution", 1)}, {"R5", New KeyValuePair(Of String, Integer)("resolution", 5)},
-        {"R2", New KeyValuePair(Of String, Integer)("resolution", 2)},
-        {"E0", New KeyValuePair(Of String, Integer)("enable", 0)}, {"E1", New KeyValuePair(Of String, Integer)("enable", 1)}}
+        {"KUS", Setting("trigger", 0)}, {"KUN", Setting("trigger", 1)},
+        {"KQS", Setting("dither", 0)}, {"KQN", Setting("dither", 1)},
+        {"S0", Setting("source", 0)}, {"S1", Setting("source", 1)},
+        {"A0", Setting("action", 0)}, {"A1", Setting("action", 1)},
+        {"R1", Setting("resolution", 1)}, {"R5", Setting("resolution", 5)},
+        {"R2", Setting("resolution", 2)},
+        {"E0", Setting("enable", 0)}, {"E1", Setting("enable", 1)}}
 
     ' Commands that carry digits: the setting each one sets and how many digits it carries.
     Private ReadOnly Numeric As New Dictionary(Of String, KeyValuePair(Of String, Integer)) From {
-        {"KM", New KeyValuePair(Of String, Integer)("mode", 4)}, {"HZ", New KeyValuePair(Of String, Integer)("frequency", 5)},
-        {"D", New KeyValuePair(Of String, Integer)("duty", 4)}, {"KS", New KeyValuePair(Of String, Integer)("setpoint", 4)},
-        {"KT", New KeyValuePair(Of String, Integer)("timeout", 5)}, {"KA", New KeyValuePair(Of String, Integer)("peak", 4)},
-        {"KF", New KeyValuePair(Of String, Integer)("factor", 4)}, {"KUF", New KeyValuePair(Of String, Integer)("trigfreq", 3)},
-        {"KUD", New KeyValuePair(Of String, Integer)("trigduty", 3)}, {"KQF", New KeyValuePair(Of String, Integer)("ditherfreq", 3)},
-        {"KQD", New KeyValuePair(Of String, Integer)("ditheramp", 3)}, {"KL", New KeyValuePair(Of String, Integer)("loop", 4)},
-        {"KR", New KeyValuePair(Of String, Integer)("ramp", 4)}, {"KC", New KeyValuePair(Of String, Integer)("startup", 4)},
-        {"KX", New KeyValuePair(Of String, Integer)("maxduty", 4)}, {"KN", New KeyValuePair(Of String, Integer)("minduty", 4)},
-        {"KH", New KeyValuePair(Of String, Integer)("dutychange", 4)}, {"KP", New KeyValuePair(Of String, Integer)("kp", 4)},
-        {"KI", New KeyValuePair(Of String, Integer)("ki", 4)}, {"KD", New KeyValuePair(Of String, Integer)("kd", 4)},
-        {"KG", New KeyValuePair(Of String, Integer)("kg", 4)}, {"CIM", New KeyValuePair(Of String, Integer)("calibration", 4)}}
+        {"KM", Setting("mode", 4)}, {"HZ", Setting("frequency", 5)},
+        {"D", Setting("duty", 4)}, {"KS", Setting("setpoint", 4)},
+        {"KT", Setting("timeout", 5)}, {"KA", Setting("peak", 4)},
+        {"KF", Setting("factor", 4)}, {"KUF", Setting("trigfreq", 3)},
+        {"KUD", Setting("trigduty", 3)}, {"KQF", Setting("ditherfreq", 3)},
+        {"KQD", Setting("ditheramp", 3)}, {"KL", Setting("loop", 4)},
+        {"KR", Setting("ramp", 4)}, {"KC", Setting("startup", 4)},
+        {"KX", Setting("maxduty", 4)}, {"KN", Setting("minduty", 4)},
+        {"KH", Setting("dutychange", 4)}, {"KP", Setting("kp", 4)},
+        {"KI", Setting("ki", 4)}, {"KD", Setting("kd", 4)},
+        {"KG", Setting("kg", 4)}, {"CIM", Setting("calibration", 4)}}
+
+    Private Function Setting(ByVal name As String, ByVal number As Integer) As KeyValuePair(Of String, Integer)
+        Return New KeyValuePair(Of String, Integer)(name, number)
+    End Function
 
     ' Every setting's starting value, inside every range the program checks.
     Private Function FactorySettings() As Dictionary(Of String, Integer)
