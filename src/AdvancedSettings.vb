@@ -189,8 +189,8 @@ Public Class AdvancedSettings
         If P805Main.cmdSuccess = 0 Then
             MessageCenter.Text = "Current Loop Update time set"
             settingsChanged = True
-            ' Stores the 5 ms unit count, which Load multiplies by 5.
-            P805Main.lt = Convert.ToString(LoopUpdateTm.Value / 5)
+            ' Stores the 5 ms unit count that was sent, which Load multiplies by 5.
+            P805Main.lt = Convert.ToString(msecs)
         ElseIf P805Main.cmdSuccess = 4 Then
             MessageCenter.Text = "Command Error"
         Else

@@ -194,6 +194,7 @@ Public Class Ramp
                     Else
                         'once maximum duty has been reached sets duty or current to maximum and moving ramp immediately on to next state
                         state = 2
+                        DutyTemp = DutyMax 'ramp down starts from the maximum that was sent
                         If (P805Main.newMode = 0) Then
                             SetDuty(DutyMax)
                             CurrentDuty.Text = CStr((DutyMax * 100) / 5000)
@@ -239,6 +240,7 @@ Public Class Ramp
                     'once minimum duty has been reached sets duty or current to minimum and moving ramp immediately on to next state
                     LCount = LCount + 1
                     state = 1
+                    DutyTemp = DutyMin 'next loop's ramp up starts from the minimum that was sent
                     If (P805Main.newMode = 0) Then
                         SetDuty(DutyMin)
                         CurrentDuty.Text = CStr((DutyMin * 100) / 5000)

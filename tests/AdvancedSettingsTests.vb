@@ -35,6 +35,17 @@ Public Class AdvancedSettingsTests
     End Sub
 
     <Test>
+    Sub LoopTimeNotAMultipleOfFive_ReopensShowingWhatTheUnitHolds()
+        OpenAdvancedSettings()
+        Dim window = AdvancedSettings
+        SetAndRead(window.LoopUpdateTm, 12, window.LoopUpdateTmSet, "K3*", 4, 2)
+        AnswerDialog(Of saveSettings)(Sub(f) f.Cancel_Button.PerformClick())
+        window.CloseToolStripMenuItem.PerformClick()
+        P805Main.AdvancedToolStripMenuItem.PerformClick()
+        Assert.AreEqual(10D, AdvancedSettings.LoopUpdateTm.Value)
+    End Sub
+
+    <Test>
     Sub Dither_TurnsOnAndOff()
         OpenAdvancedSettings()
         Choose(AdvancedSettings.DitherCmdSrc, 1)

@@ -74,6 +74,19 @@ Public Class SequenceTests
     End Sub
 
     <Test>
+    Sub RampPastItsLimits_KeepsEachLoopWithinMinToMax()
+        OpenRamp(10, 40)
+        Ramp.StepUpNum.Value = 17.6D
+        Ramp.StepDownNum.Value = 30
+        Ramp.LoopCount.Value = 2
+        Dim log = Sent(Sub()
+                           Ramp.StartButton.PerformClick()
+                           WaitFor(Function() Ramp.Messages.Text.StartsWith("Ramp Function Complete"))
+                       End Sub)
+        CollectionAssert.AreEqual({"D0500*", "D1380*", "D2000*", "D0500*", "D1380*", "D2000*", "D0500*", "D0000*"}, Commands(log, "D"))
+    End Sub
+
+    <Test>
     Sub RampStop_ZeroesTheOutput()
         OpenRamp(0, 10)
         Ramp.StartButton.PerformClick()
