@@ -53,15 +53,16 @@ Public Class Cycle
         Dim temp2 As Array
         OpenFileDialog1.ShowDialog()
         newfile = Me.OpenFileDialog1.FileName
-        ' The outer Catch swallows a failure to open the file, such as a cancelled dialog, without
-        ' any message.
+        ' A file that cannot be opened shows its error; a cancelled dialog with no file chosen
+        ' shows nothing.
         Try
             Dim myReader As System.IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(newfile)
             Try
                 temp1 = myReader.ReadLine
                 temp1.Replace("\r\n", "")
                 ' A non-numeric first line throws here and its message is shown in TextBox4.
-                ' Counts of 500 or more are capped at 500.
+                ' Counts below 1 are raised to 1 and counts of 500 or more are capped at 500.
+                If Convert.ToInt16(temp1) < 1 Then temp1 = "1"
                 If Convert.ToInt16(temp1) < 500 Then
                     lpcnt.Text = temp1
                     numloops = temp1
@@ -113,9 +114,10 @@ Public Class Cycle
                 TextBox4.Text = "PWM Cycling File Loaded"
             Catch ex As Exception
                 TextBox4.Text = ex.Message
+                myReader.Close()
             End Try
         Catch ex As Exception
-
+            If newfile <> "" Then TextBox4.Text = ex.Message
         End Try
 
 

@@ -113,15 +113,15 @@ Partial Public Class P805Main
                                                         OutOfRange = False
                                                         settingError.Show()
                                                     End If
+                                                    connected = True
+                                                    'set controls on
+                                                    HWToolStripMenuItem.Enabled = True
+                                                    CommandInterfaceToolStripMenuItem.Enabled = True
+                                                    SaveButton.Enabled = True
+                                                    ReadButton.Enabled = True
                                                 Else
                                                     MessageCenter.Text = "Device not found"
                                                 End If
-                                                connected = True
-                                                'set controls on
-                                                HWToolStripMenuItem.Enabled = True
-                                                CommandInterfaceToolStripMenuItem.Enabled = True
-                                                SaveButton.Enabled = True
-                                                ReadButton.Enabled = True
 
                                             Else
                                                 MessageCenter.Text = "Bad Data"
@@ -133,6 +133,9 @@ Partial Public Class P805Main
                                 End If
 
                             End If
+                            ' A device that was opened but not connected is closed again, so the
+                            ' next connect opens it afresh.
+                            If connected = False Then Status = HidUart_Close(m_hiduart)
 
                         Else
                             MessageCenter.Text = "Device open error"
@@ -223,10 +226,10 @@ Partial Public Class P805Main
             Dim settingstatus As New System.Windows.Forms.DialogResult
             settingstatus = saveSettings.ShowDialog()
 
-            ' OK writes the configuration to device memory before exiting. Cancel closes the
-            ' handle and exits without saving.
+            ' OK writes the configuration to device memory and exits once it is saved; a failed
+            ' save stays open with its error shown. Cancel exits without saving. The handle is
+            ' closed before exiting.
             If settingstatus = Windows.Forms.DialogResult.OK Then
-                settingsChanged = False
                 ' The save command depends on OpMode: 0 sends "EAV*", 2 sends "KEC*", and any
                 ' other value sends "KEP*". SaveButton_Click uses the same mapping and must stay
                 ' in step.
@@ -258,6 +261,7 @@ Partial Public Class P805Main
 
                 If cmdSuccess = 0 Then
                     MessageCenter.Text = "Configuration Saved"
+                    settingsChanged = False
 
                 ElseIf cmdSuccess = 4 Then
                     MessageCenter.Text = "Command Error"
@@ -269,7 +273,8 @@ Partial Public Class P805Main
                 cmdSuccess = 0
 
 
-            ElseIf settingstatus = Windows.Forms.DialogResult.Cancel Then
+            End If
+            If settingstatus = Windows.Forms.DialogResult.Cancel Or settingsChanged = False Then
                 device_open = False
                 Status = HidUart_IsOpened(m_hiduart, device_open)
                 If Status = HID_UART_SUCCESS Then
@@ -278,8 +283,8 @@ Partial Public Class P805Main
                         connected = False
                     End If
                 End If
+                Application.Exit()
             End If
-            Application.Exit()
         End If
     End Sub
 

@@ -440,8 +440,8 @@ Partial Public Class P805Main
             If peakTORng.SelectedIndex = 2 Then
                 peakTimeout.Value = peakTimeoutTemp / 10
             Else
-                ' Outside mode 6, readK1 replaces the stored timeout with the range minimum, 100
-                ' or 500, so this shows that minimum rather than the device value.
+                ' Outside mode 6, readK1 has scaled the device value to the range shown and kept it
+                ' within that range.
                 peakTimeout.Value = peakTimeoutTemp
             End If
         End If
@@ -609,7 +609,7 @@ Partial Public Class P805Main
                 ' shown, in steps of 50.
                 If peakTimeoutTemp < 500 Then
                     peakTORng.SelectedIndex = 1  '  short
-                    peakTimeoutTemp = 100
+                    peakTimeoutTemp = Math.Min(Math.Max(peakTimeoutTemp * 100, 100), 5000)
                     ' Setting SelectedIndex in code does not raise SelectionChangeCommitted, so no
                     ' trigger command is sent and the trigger controls keep their enabled state.
                     TrigTiming.SelectedIndex = 1  'next trigger
@@ -618,7 +618,7 @@ Partial Public Class P805Main
                     peakTimeout.Increment = 100
                 Else
                     peakTORng.SelectedIndex = 0  '  long
-                    peakTimeoutTemp = 500
+                    peakTimeoutTemp = Math.Min(peakTimeoutTemp, 25000)
                     peakTimeout.Maximum = 25000
                     peakTimeout.Minimum = 500
                     peakTimeout.Increment = 50

@@ -597,7 +597,7 @@ Partial Public Class P805Main
             ' Trigger timing and timeout range are fixed in modes 9 and 10.
             TrigTiming.Enabled = False
 
-            peakTORng.SelectedText = 2 '65ms
+            peakTORng.SelectedIndex = 2 '65ms
             peakTORng.Enabled = False
 
             ' In modes 9 and 10 the timeout takes tenths from 0.1 to 1000 instead of whole steps

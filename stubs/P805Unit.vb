@@ -4,6 +4,8 @@
 Public Module P805Unit
     ''' <summary>Whether the unit is plugged in; for tests of a missing or lost unit alone.</summary>
     Public Attached As Boolean = True
+    ''' <summary>The model number the unit reports; for tests of another model alone.</summary>
+    Public Model As Integer = 805
 
     Private settings As Dictionary(Of String, Integer) = FactorySettings()
 
@@ -60,7 +62,7 @@ Public Module P805Unit
 
     Private Function Respond(ByVal c As String) As String
         Select Case c
-            Case "I" : Return "PWMC I00805 HW   01006 SW   00103 SN   12345$"
+            Case "I" : Return "PWMC I" & Model.ToString("00000") & " HW   01006 SW   00103 SN   12345$"
             Case "Q" : Return "PWMC805 Q   HZ" & F("frequency") & "D" & F("duty") & "S" & settings("source") & "A" & settings("action") &
                     "R" & F("resolution") & "E" & settings("enable") & "$"
             Case "K1" : Return "K1 MD " & F("mode") & " PKI  " & F("peak") & " SPR  00000 PKT  " & F("timeout") & " SET  " & F("setpoint") & "$"

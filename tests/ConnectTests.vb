@@ -87,6 +87,15 @@ Public Class ConnectTests
         P805Main.mDutySet.PerformClick()
         Assert.IsTrue(ExitAsks("Cancel", log))
         StringAssert.DoesNotContain("EAV*", log)
+
+        Connect()
+        P805Main.mDutySet.PerformClick()
+        P805Unit.Attached = False
+        Dim main = P805Main
+        AnswerDialog(Of saveSettings)(Sub(f) f.OK_Button.PerformClick())
+        main.ExitToolStripMenuItem.PerformClick()
+        Assert.IsFalse(main.IsDisposed)
+        Assert.AreEqual("Device Error", main.MessageCenter.Text)
     End Sub
 
     <Test>
@@ -96,6 +105,14 @@ Public Class ConnectTests
         P805Main.Show()
         P805Main.ConnectStripMenuItem.PerformClick()
         Assert.AreEqual("No Devices Found", P805Main.MessageCenter.Text)
+
+        Reset()
+        P805Unit.Model = 806
+        P805Main.Show()
+        P805Main.ConnectStripMenuItem.PerformClick()
+        Assert.AreEqual("Device not found", P805Main.MessageCenter.Text)
+        Assert.IsFalse(P805Main.ReadButton.Enabled)
+        Assert.IsFalse(P805Main.HWToolStripMenuItem.Enabled)
 
         Connect()
         P805Unit.Attached = False

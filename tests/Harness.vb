@@ -18,6 +18,7 @@ Module Harness
             p.SetValue(My.Forms, Nothing)
         Next
         P805Unit.Attached = True
+        P805Unit.Model = 805
         P805Unit.Answer("EDF*")
     End Sub
 

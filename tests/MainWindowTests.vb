@@ -131,6 +131,9 @@ Public Class MainWindowTests
         P805Main.peakTimeoutSet.PerformClick()
         Assert.AreEqual("Peak Timeout set", P805Main.MessageCenter.Text)
         Assert.AreEqual(23, Reads("K1*", 40))
+        P805Main.ReadButton.PerformClick()
+        Assert.AreEqual(1, P805Main.peakTORng.SelectedIndex)
+        Assert.AreEqual(2300D, P805Main.peakTimeout.Value)
         Choose(P805Main.peakTORng, 2)
         Assert.AreEqual(1, P805Main.peakTimeout.DecimalPlaces)
         P805Main.peakTimeout.Value = 12.5D
@@ -140,6 +143,8 @@ Public Class MainWindowTests
         P805Main.peakTimeout.Value = 1500
         P805Main.peakTimeoutSet.PerformClick()
         Assert.AreEqual(1500, Reads("K1*", 40))
+        P805Main.ReadButton.PerformClick()
+        Assert.AreEqual(1500D, P805Main.peakTimeout.Value)
     End Sub
 
     <Test>

@@ -84,6 +84,16 @@ Public Class SequenceTests
                            WaitFor(Function() Ramp.Messages.Text.StartsWith("Ramp Function Complete"))
                        End Sub)
         CollectionAssert.AreEqual({"D0500*", "D1380*", "D2000*", "D0500*", "D1380*", "D2000*", "D0500*", "D0000*"}, Commands(log, "D"))
+
+        OpenRamp(0, 2)
+        Ramp.StepUpNum.Value = 1
+        Ramp.StepDownNum.Value = 10
+        Ramp.LoopCount.Value = 2
+        log = Sent(Sub()
+                       Ramp.StartButton.PerformClick()
+                       WaitFor(Function() Ramp.Messages.Text.StartsWith("Ramp Function Complete"))
+                   End Sub)
+        CollectionAssert.AreEqual({"D0000*", "D0050*", "D0100*", "D0000*", "D0050*", "D0100*", "D0000*", "D0000*"}, Commands(log, "D"))
     End Sub
 
     <Test>
