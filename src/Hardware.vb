@@ -66,14 +66,12 @@ Partial Public Class Hardware
         wbuffer(7) = Asc("*")
 
         Dim sCalI As String
-        Dim dCal As Double
 
         sCalI = CStr(calSetting.Value)
-        dCal = CDbl(sCalI)
         ' The control allows 200 to 2000, so values below 1000 have three digits. Byte 3 gets a
         ' fixed pad and the digits fill bytes 4 to 6. For example, 250 sends pad,'2','5','0' and
         ' 1500 sends '1','5','0','0'.
-        If dCal < 1000 Then
+        If calSetting.Value < 1000 Then
             wbuffer(3) = 48
             wbuffer(4) = AscW(Mid(sCalI, 1, 1))
             wbuffer(5) = AscW(Mid(sCalI, 2, 1))

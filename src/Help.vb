@@ -3,8 +3,7 @@ Partial Public Class Help
         ' The relative path resolves against the current working directory, which may not be the
         ' program folder.
         If My.Computer.FileSystem.FileExists(".\p805_HelpFile.rtf") Then             ' load the rtf file on start up if the file exist
-            Dim pFile As String = "p805_HelpFile.rtf"
-            RichTextBox1.LoadFile(pFile, RichTextBoxStreamType.RichText)
+            RichTextBox1.LoadFile("p805_HelpFile.rtf", RichTextBoxStreamType.RichText)
         Else
             RichTextBox1.Text = "Help file not found" 'display a message if it the file is missing
         End If

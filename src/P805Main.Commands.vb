@@ -79,7 +79,7 @@ Partial Public Class P805Main
         Dim ADithB As Boolean = False
         ' Below 1000 Hz the dither group on the advanced settings form is disabled. ADithB records
         ' that dither was actually turned off so the message can say why.
-        If phFrequency.Value < CDec(1000) Then
+        If phFrequency.Value < 1000 Then
             AdvancedSettings.GroupBox4.Enabled = False
             ' Dither is switched off on the device ("KQS*") before the frequency is sent, and the
             ' dither source box is set to match.
@@ -128,25 +128,25 @@ Partial Public Class P805Main
         End If
         wbuffer(7) = 42
         svar = CStr(phFrequency.Value)
-        If phFrequency.Value < CDec(10) Then
+        If phFrequency.Value < 10 Then
             wbuffer(2) = Asc("0")
             wbuffer(3) = Asc("0")
             wbuffer(4) = Asc("0")
             wbuffer(5) = Asc("0")
             wbuffer(6) = AscW(Mid(svar, 1, 1))
-        ElseIf phFrequency.Value < CDec(100) Then
+        ElseIf phFrequency.Value < 100 Then
             wbuffer(2) = Asc("0")
             wbuffer(3) = Asc("0")
             wbuffer(4) = Asc("0")
             wbuffer(5) = AscW(Mid(svar, 1, 1))
             wbuffer(6) = AscW(Mid(svar, 2, 1))
-        ElseIf phFrequency.Value < CDec(1000) Then
+        ElseIf phFrequency.Value < 1000 Then
             wbuffer(2) = Asc("0")
             wbuffer(3) = Asc("0")
             wbuffer(4) = AscW(Mid(svar, 1, 1))
             wbuffer(5) = AscW(Mid(svar, 2, 1))
             wbuffer(6) = AscW(Mid(svar, 3, 1))
-        ElseIf phFrequency.Value < CDec(10000) Then
+        ElseIf phFrequency.Value < 10000 Then
             wbuffer(2) = Asc("0")
             wbuffer(3) = AscW(Mid(svar, 1, 1))
             wbuffer(4) = AscW(Mid(svar, 2, 1))
@@ -423,7 +423,7 @@ Partial Public Class P805Main
             If peakCurrentTemp > CDbl(measrng) Or peakCurrentTemp < CDbl(miniset) Then
                 peakCurrent.Value = CDec(miniset)
             Else
-                peakCurrent.Value = CDec(peakCurrentTemp)
+                peakCurrent.Value = peakCurrentTemp
             End If
             ' A zero setpoint stays zero; a nonzero one below miniset is raised to miniset. The
             ' hold current then copies this value.
@@ -432,7 +432,7 @@ Partial Public Class P805Main
             ElseIf ccCurrentSPTemp < CDbl(miniset) Then
                 ccCurrentSetpoint.Value = CDec(miniset)
             Else
-                ccCurrentSetpoint.Value = CDec(ccCurrentSPTemp)
+                ccCurrentSetpoint.Value = ccCurrentSPTemp
             End If
             phHoldCurrent.Value = ccCurrentSetpoint.Value
             ' Index 2 is chosen by readK1 only in mode 6, where the device counts tenths: 125 is

@@ -34,10 +34,10 @@ Partial Public Class P805Main
             ' or non-numeric field gives Val of 0, which lands on the minimum and is flagged.
             If Val(Mid$(s, 15, 5)) > mFrequency.Maximum Then
                 OutOfRange = True
-                mFrequency.Value = CDec(mFrequency.Maximum)
+                mFrequency.Value = mFrequency.Maximum
             ElseIf Val(Mid$(s, 15, 5)) < mFrequency.Minimum Then
                 OutOfRange = True
-                mFrequency.Value = CDec(mFrequency.Minimum)
+                mFrequency.Value = mFrequency.Minimum
             Else
                 mFrequency.Value = CDec(Val(Mid$(s, 15, 5)))
             End If
@@ -277,10 +277,10 @@ Partial Public Class P805Main
             ' Clamped to the control's own limits so the assignment cannot throw.
             If Val(Mid$(s, 18, 5)) > TFrequency.Maximum Then
                 OutOfRange = True
-                TFrequency.Value = CDec(TFrequency.Maximum)
+                TFrequency.Value = TFrequency.Maximum
             ElseIf Val(Mid$(s, 18, 5)) < TFrequency.Minimum Then
                 OutOfRange = True
-                TFrequency.Value = CDec(TFrequency.Minimum)
+                TFrequency.Value = TFrequency.Minimum
             Else
                 TFrequency.Value = CDec(Val(Mid$(s, 18, 5)))
             End If
