@@ -350,12 +350,12 @@ Partial Public Class P805Main
 
     Private Sub ccFrqSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ccFrqSet.Click, mFrqSet.Click
         ' mFrqSet sets mFrequency with the same snapping, trimming and dither handling.
-        Dim ccFrequency As NumericUpDown = If(sender Is mFrqSet, mFrequency, Me.ccFrequency)
+        Dim frequency As NumericUpDown = If(sender Is mFrqSet, mFrequency, ccFrequency)
         Dim s As String
         Dim disabledither As Boolean = False
         ' Below 1000 Hz the dither settings group is disabled. If dither is on (ditherEn = 1),
         ' the device is told to turn it off with "KQS*" before the frequency is sent.
-        If ccFrequency.Value < 1000 Then
+        If frequency.Value < 1000 Then
             AdvancedSettings.GroupBox4.Enabled = False
             If ditherEn = 1 Then
                 ditherEn = 0
@@ -377,18 +377,18 @@ Partial Public Class P805Main
             AdvancedSettings.GroupBox4.Enabled = True
         End If
         'limit the frequency steps
-        If ccFrequency.Value > 5000 And ccFrequency.Value < 6000 Then
-            ccFrequency.Value = 5000
-        ElseIf ccFrequency.Value > 5999 And ccFrequency.Value < 7000 Then
-            ccFrequency.Value = 6000
-        ElseIf ccFrequency.Value > 6999 And ccFrequency.Value < 7500 Then
-            ccFrequency.Value = 7000
-        ElseIf ccFrequency.Value > 7499 And ccFrequency.Value < 8000 Then
-            ccFrequency.Value = 7500
-        ElseIf ccFrequency.Value > 7999 And ccFrequency.Value < 9000 Then
-            ccFrequency.Value = 8000
-        ElseIf ccFrequency.Value > 8999 And ccFrequency.Value < 10000 Then
-            ccFrequency.Value = 9000
+        If frequency.Value > 5000 And frequency.Value < 6000 Then
+            frequency.Value = 5000
+        ElseIf frequency.Value > 5999 And frequency.Value < 7000 Then
+            frequency.Value = 6000
+        ElseIf frequency.Value > 6999 And frequency.Value < 7500 Then
+            frequency.Value = 7000
+        ElseIf frequency.Value > 7499 And frequency.Value < 8000 Then
+            frequency.Value = 7500
+        ElseIf frequency.Value > 7999 And frequency.Value < 9000 Then
+            frequency.Value = 8000
+        ElseIf frequency.Value > 8999 And frequency.Value < 10000 Then
+            frequency.Value = 9000
         End If
 
         RBytes = 1
@@ -398,20 +398,20 @@ Partial Public Class P805Main
         wbuffer(1) = 90 'Z
         ' Above 1000 Hz the value is rounded down to a multiple of 5. For example, 1234 becomes
         ' 1230. The snapped values above are already multiples of 5.
-        If ccFrequency.Value > 1000 Then ccFrequency.Value = ccFrequency.Value - (ccFrequency.Value Mod 5)
+        If frequency.Value > 1000 Then frequency.Value = frequency.Value - (frequency.Value Mod 5)
         wbuffer(7) = 42
 
-        s = CStr(ccFrequency.Value)
+        s = CStr(frequency.Value)
 
         ' if the value is less than 10 then the msb is a zero and string width offset is one position bigger
-        If ccFrequency.Value < 10 Then
+        If frequency.Value < 10 Then
             wbuffer(2) = 48
             wbuffer(3) = 48
             wbuffer(4) = 48
             wbuffer(5) = 48
             wbuffer(6) = AscW(Mid(s, 1, 1))
         Else
-            If ccFrequency.Value < 100 Then
+            If frequency.Value < 100 Then
                 wbuffer(2) = 48
                 wbuffer(3) = 48
                 wbuffer(4) = 48
@@ -420,7 +420,7 @@ Partial Public Class P805Main
 
             Else
                 'hundred
-                If ccFrequency.Value < 1000 Then
+                If frequency.Value < 1000 Then
                     wbuffer(2) = 48
                     wbuffer(3) = 48
                     wbuffer(4) = AscW(Mid(s, 1, 1))
@@ -429,7 +429,7 @@ Partial Public Class P805Main
 
                 Else
                     ' thousand
-                    If ccFrequency.Value < 10000 Then
+                    If frequency.Value < 10000 Then
                         wbuffer(2) = 48
                         wbuffer(3) = AscW(Mid(s, 1, 1))
                         wbuffer(4) = AscW(Mid(s, 2, 1))
